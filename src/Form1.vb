@@ -24,13 +24,12 @@ Public Class Form1
         Dim intParentOrdinal As Integer
         Dim intChildOrdinal As Integer
         Dim objParentNode As TreeNode
-        Dim objChildNode As TreeNode
 
         'Generate some dummy data in our TreeView control.
         For intParentOrdinal = 1 To 5
             objParentNode = Me.tvwPermissions.Nodes.Add("Parent " + intParentOrdinal.ToString)
             For intChildOrdinal = 1 To 3
-                objChildNode = objParentNode.Nodes.Add("Child " + intChildOrdinal.ToString)
+                objParentNode.Nodes.Add("Child " + intChildOrdinal.ToString)
             Next
         Next
 
